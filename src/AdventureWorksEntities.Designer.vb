@@ -2,13 +2,14 @@ Option Strict On
 Option Explicit On
 
 Imports System.ComponentModel
-Imports System.Data.EntityClient
-Imports System.Data.Objects
-Imports System.Data.Objects.DataClasses
+Imports System.Data.Entity.Core.EntityClient
+Imports System.Data.Entity.Core.Objects
+Imports System.Data.Entity.Core.Objects.DataClasses
 Imports System.Runtime.Serialization
 Imports System.Xml.Serialization
 
-
+<Assembly: EdmSchemaAttribute()>
+<Assembly: EdmRelationshipAttribute("AdventureWorksModel", "FK_Employee_Employee_ManagerID", "Employee", Global.System.Data.Entity.Core.Metadata.Edm.RelationshipMultiplicity.ZeroOrOne, GetType(Employee), "Employee1", Global.System.Data.Entity.Core.Metadata.Edm.RelationshipMultiplicity.Many, GetType(Employee), True)>
 
 Partial Public Class AdventureWorksEntities
     Inherits ObjectContext

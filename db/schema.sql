@@ -1,0 +1,48 @@
+-- The tables that src/AdventureWorks.ssdl maps.
+CREATE TABLE IF NOT EXISTS Employee (
+  EmployeeID INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  NationalIDNumber VARCHAR(15) NOT NULL,
+  ContactID INT NOT NULL,
+  LoginID VARCHAR(256) NOT NULL,
+  ManagerID INT NULL,
+  Title VARCHAR(50) NOT NULL,
+  BirthDate DATETIME NOT NULL,
+  MaritalStatus CHAR(1) NOT NULL,
+  Gender CHAR(1) NOT NULL,
+  HireDate DATETIME NOT NULL,
+  SalariedFlag TINYINT(1) NOT NULL,
+  VacationHours SMALLINT NOT NULL,
+  SickLeaveHours SMALLINT NOT NULL,
+  CurrentFlag TINYINT(1) NOT NULL,
+  rowguid CHAR(36) NOT NULL,
+  ModifiedDate DATETIME NOT NULL,
+  CONSTRAINT FK_Employee_Employee_ManagerID FOREIGN KEY (ManagerID) REFERENCES Employee (EmployeeID)
+);
+
+CREATE TABLE IF NOT EXISTS Product (
+  ProductID INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(50) NOT NULL,
+  ProductNumber VARCHAR(25) NOT NULL,
+  MakeFlag TINYINT(1) NOT NULL,
+  FinishedGoodsFlag TINYINT(1) NOT NULL,
+  Color VARCHAR(15) NULL,
+  SafetyStockLevel SMALLINT NOT NULL,
+  ReorderPoint SMALLINT NOT NULL,
+  StandardCost DECIMAL(19,4) NOT NULL,
+  ListPrice DECIMAL(19,4) NOT NULL,
+  Size VARCHAR(5) NULL,
+  SizeUnitMeasureCode CHAR(3) NULL,
+  WeightUnitMeasureCode CHAR(3) NULL,
+  Weight DECIMAL(8,2) NULL,
+  DaysToManufacture INT NOT NULL,
+  ProductLine CHAR(2) NULL,
+  Class CHAR(2) NULL,
+  Style CHAR(2) NULL,
+  ProductSubcategoryID INT NULL,
+  ProductModelID INT NULL,
+  SellStartDate DATETIME NOT NULL,
+  SellEndDate DATETIME NULL,
+  DiscontinuedDate DATETIME NULL,
+  rowguid CHAR(36) NOT NULL,
+  ModifiedDate DATETIME NOT NULL
+);
