@@ -4,12 +4,20 @@ Imports Xunit
 
 ' Jobs 1 to 7: the model against the MariaDB database that db/setup.sh prepares.
 Public Class ModelTests
-    Private Shared Function Saved(Of T As Class)(entity As T) As T
+    Private Shared Function Saved(employee As Employee) As Employee
         Using context As New AdventureWorksEntities()
-            context.AddObject(If(TypeOf entity Is Product, "Products", "Employees"), entity)
+            context.AddToEmployees(employee)
             context.SaveChanges()
         End Using
-        Return entity
+        Return employee
+    End Function
+
+    Private Shared Function Saved(product As Product) As Product
+        Using context As New AdventureWorksEntities()
+            context.AddToProducts(product)
+            context.SaveChanges()
+        End Using
+        Return product
     End Function
 
     <Fact>
@@ -57,7 +65,7 @@ Public Class ModelTests
     Public Sub UnsetProductMembersComeBackAsNothing()
         Dim stored = Saved(EntityTests.NewProduct())
         Using context As New AdventureWorksEntities()
-            Dim read = context.Products.Where(Function(p) p.ProductNumber = stored.ProductNumber).Single()
+            Dim read = context.Products.Single(Function(p) p.ProductNumber = stored.ProductNumber)
             Assert.Equal(stored.Name, read.Name)
             Assert.Equal(stored.StandardCost, read.StandardCost)
             Assert.Equal(stored.SellStartDate, read.SellStartDate)
@@ -69,11 +77,7 @@ Public Class ModelTests
 
     <Fact>
     Public Sub AddsEmployeeWithGeneratedKey()
-        Dim employee = EntityTests.NewEmployee()
-        Using context As New AdventureWorksEntities()
-            context.AddToEmployees(employee)
-            context.SaveChanges()
-        End Using
+        Dim employee = Saved(EntityTests.NewEmployee())
         Assert.NotEqual(0, employee.EmployeeID)
         Using context As New AdventureWorksEntities()
             Assert.Equal(employee.LoginID, context.Employees.Single(Function(e) e.EmployeeID = employee.EmployeeID).LoginID)
@@ -82,11 +86,7 @@ Public Class ModelTests
 
     <Fact>
     Public Sub AddsProductWithGeneratedKey()
-        Dim product = EntityTests.NewProduct()
-        Using context As New AdventureWorksEntities()
-            context.AddToProducts(product)
-            context.SaveChanges()
-        End Using
+        Dim product = Saved(EntityTests.NewProduct())
         Assert.NotEqual(0, product.ProductID)
         Using context As New AdventureWorksEntities()
             Assert.Equal(product.ProductNumber, context.Products.Single(Function(p) p.ProductID = product.ProductID).ProductNumber)
@@ -119,10 +119,7 @@ Public Class ModelTests
         Dim manager = EntityTests.NewEmployee()
         Dim report = EntityTests.NewEmployee()
         report.Employee2 = manager
-        Using context As New AdventureWorksEntities()
-            context.AddToEmployees(report)
-            context.SaveChanges()
-        End Using
+        Saved(report)
         Using context As New AdventureWorksEntities()
             Dim read = context.Employees.Single(Function(e) e.EmployeeID = report.EmployeeID)
             Assert.Equal(manager.EmployeeID, read.ManagerID)
