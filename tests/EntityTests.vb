@@ -3,7 +3,7 @@ Imports System.Runtime.Serialization
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports Xunit
 
-' Jobs 8 and 9: the entities' own rules, with no database.
+' The entities' own rules, with no database.
 Public Class EntityTests
     Friend Shared Function NewEmployee() As Employee
         Return Employee.CreateEmployee(0, Guid.NewGuid().ToString("N").Substring(0, 15), 7, "adventure-works\" & Guid.NewGuid().ToString("N"), "Design Engineer", #5/3/1970#, "M", "F", #2/15/2001#, True, 10, 25, True, Guid.NewGuid(), #6/1/2010#)

@@ -2,7 +2,7 @@ Imports System.Configuration
 Imports System.Data.Entity.Core.EntityClient
 Imports Xunit
 
-' Jobs 1 to 7: the model against the MariaDB database that db/setup.sh prepares.
+' The model against the MariaDB database that db/setup.sh prepares.
 Public Class ModelTests
     Private Shared Function Saved(employee As Employee) As Employee
         Using context As New AdventureWorksEntities()
